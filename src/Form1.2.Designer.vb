@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NORTEMEXMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents StepsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectGuidelinesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MatchParametersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectIndexPeriodToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalculateWQIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalculateCIoptionalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CurrentSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrenchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UsingCalculatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CIInstallToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFD As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents OpenFDGLSp As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents OpenFDPM As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFDExcel As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents dgExcel As Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents UltraGroupBox1 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents DisclaimerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AcknowledgementsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WQIUTC As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents exportpanel As Infragistics.Win.Misc.UltraPanel
+    Friend WithEvents exportlbl1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Exportlbl As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ExpExcelbtn As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents cssc As System.Windows.Forms.SplitContainer
+    Friend WithEvents cursettlbl3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cursettlbl2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cursettlbl4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cursettlbl5 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents cursettPanel As Infragistics.Win.Misc.UltraPanel
+    Friend WithEvents curSettlbl As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents curSettlbl1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents CITab As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage5 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl15 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl16 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents CIpanel As Infragistics.Win.Misc.UltraPanel
+    Friend WithEvents UltraGroupBox2 As Infragistics.Win.Misc.UltraGroupBox
+    Friend WithEvents lblDetLimSel As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents DetLimitOpt As Infragistics.Win.UltraWinEditors.UltraOptionSet
+    Friend WithEvents ciprogbar As Infragistics.Win.UltraWinProgressBar.UltraProgressBar
+    Friend WithEvents CIbtn As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents cilbl As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents citxt As System.Windows.Forms.RichTextBox
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents WQIResults As Infragistics.Win.UltraWinTabControl.UltraTabControl
+
+End Class
