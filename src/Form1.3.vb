@@ -4,7 +4,6 @@ Imports RDotNet
 Imports System.IO
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win
-Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Data
 Imports System.Globalization
 Imports Microsoft.Office.Interop

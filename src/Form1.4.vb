@@ -1,7 +1,6 @@
 Imports System.Xml.Serialization
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl
-Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Resources
 Imports Infragistics.Win.UltraWinGrid.ExcelExport
 Imports Infragistics.Win.UltraWinSchedule

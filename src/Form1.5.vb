@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System.IO
-Imports Excel = Microsoft.Office.Interop.Excel
 Imports Infragistics.Documents.Excel
 Imports System.Drawing
 Imports System.Math
