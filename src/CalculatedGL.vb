@@ -1348,8 +1348,8 @@ Public Class CalculatedGL
 
         Dim ds As New DataSet
         ' The category files are read again on every call.
-        ds.ReadXmlSchema(Application.StartupPath() & "../WQICategory.xsd")
-        ds.ReadXml(Application.StartupPath() & "../WQICategory.xml", XmlReadMode.ReadSchema)
+        ds.ReadXmlSchema(Application.StartupPath() & "/WQICategory.xsd")
+        ds.ReadXml(Application.StartupPath() & "/WQICategory.xml", XmlReadMode.ReadSchema)
 
         wqicategory = ds.Tables(0).Copy
     End Sub
