@@ -30,7 +30,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Runs action; each file dialog it opens gets the next of paths typed in and confirmed
-    ''' (Nothing cancels it), and each message box is read into Messages and closed.
+    ''' (Nothing cancels it), and each message box is read into Messages and answered with its first button.
     ''' </summary>
     Public Sub Run(form As Form1, action As Action, ParamArray paths As String())
         Messages.Clear()
@@ -42,19 +42,18 @@ Friend Module Ui
                 For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If open.GetType().Name = "MessageBoxForm" AndAlso open.Visible Then
                         Messages.Add(CStr(Field(open, "msgbox_text")))
-                        open.Close()
+                        ' The first button: OK, or Yes where the box asks.
+                        CType(Field(open, "buttons"), Button())(0).PerformClick()
                     End If
                 Next
                 For Each d In dialogs
                     Dim shown = TryCast(Field(d, "form"), Form)
                     If shown Is Nothing OrElse Not shown.Visible OrElse queue.Count = 0 Then Continue For
                     Dim path = queue.Dequeue()
-                    If path Is Nothing Then
-                        CType(Field(d, "cancelButton"), Button).PerformClick()
-                    Else
-                        CType(Field(d, "fileNameComboBox"), ComboBox).Text = path
-                        CType(Field(d, "openSaveButton"), Button).PerformClick()
-                    End If
+                    If path IsNot Nothing Then CType(Field(d, "fileNameComboBox"), ComboBox).Text = path
+                    ' Posted, so that a message box the click opens is answered by a later tick.
+                    Dim button = CType(Field(d, If(path Is Nothing, "cancelButton", "openSaveButton")), Button)
+                    shown.BeginInvoke(New Action(AddressOf button.PerformClick))
                 Next
             End Sub
         timer.Start()

@@ -356,7 +356,10 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        ''' <summary>Binding a table rebuilds band 0's columns from it and raises InitializeLayout.</summary>
+        ''' <summary>
+        ''' Binding a table rebuilds band 0's columns from it, each captioned with its column name, and
+        ''' raises InitializeLayout.
+        ''' </summary>
         Public Shadows Property DataSource As Object
             Get
                 Return MyBase.DataSource
@@ -375,7 +378,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 band.Columns.Clear()
                 If _view IsNot Nothing Then
                     For Each dc As DataColumn In _view.Table.Columns
-                        band.Columns.Add(New UltraGridColumn(dc.ColumnName, dc.Caption, Me))
+                        band.Columns.Add(New UltraGridColumn(dc.ColumnName, dc.ColumnName, Me))
                     Next
                 End If
                 MyBase.DataSource = value
