@@ -1,13 +1,13 @@
 Imports OBLELIN
 
 Public Class ExportTests
-    Private Shared Function TempFile(name As String) As String
+    Friend Shared Function TempFile(name As String) As String
         Dim dir = Path.Combine(Path.GetTempPath(), "oblelin-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Return Path.Combine(dir, name)
     End Function
 
-    Private Shared Function ReadBook(file As String) As DataSet
+    Friend Shared Function ReadBook(file As String) As DataSet
         Using stream = System.IO.File.OpenRead(file)
             Dim reader = If(file.EndsWith(".xls"), Excel.ExcelReaderFactory.CreateBinaryReader(stream), Excel.ExcelReaderFactory.CreateOpenXmlReader(stream))
             reader.IsFirstRowAsColumnNames = True

@@ -30,6 +30,24 @@ Public Class WqiTests
     End Sub
 
     <Fact>
+    Public Sub CurrentSettingsShowTheFilesThePeriodAndTheMatching()
+        Using f = Matched()
+            f.IndexPeriodOpt.Value = "All Years"
+            f.CurrentSettingsToolStripMenuItem.PerformClick()
+            Assert.Equal("Input file: " & Sample("wq_data.csv"), f.cursettlbl2.Text)
+            Assert.Equal("Guideline file: " & Sample("guidelines.csv"), f.cursettlbl3.Text)
+            Assert.Equal("Index Period: 2013-2016", f.cursettlbl5.Text)
+            Assert.True(f.cursettlbl4.Visible)
+            Assert.Equal("Parameter Matching", f.cursettlbl4.Text)
+            Dim card = f.dgPMAll1.Rows(0)
+            Assert.Equal("Matched", card.Cells("NITRATE").Text)
+            Assert.Equal(Color.Green, card.Cells("NITRATE").Appearance.BackColor)
+            Assert.Equal("Not Matched", card.Cells("temp").Text)
+            Assert.True(f.dgPMAll1.DisplayLayout.Bands(0).CardView)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UserDefinedPeriodWarnsOfReversedAndOutOfRangeDates()
         Using f = Matched()
             f.WQIUTC.Tabs(3).Selected = True
