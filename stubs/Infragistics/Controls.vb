@@ -163,7 +163,7 @@ Namespace Infragistics.Win.UltraWinEditors
             For Each entry In _items
                 Dim rb As New RadioButton With {.Text = entry.DisplayText, .Tag = entry, .AutoSize = True,
                     .Checked = entry Is _checked, .UseMnemonic = UseMnemonics,
-                    .Margin = New Padding(3, 3, 3 + _spacing, 3)}
+                    .Margin = New Padding(3, 0, 3 + _spacing, 0)}
                 AddHandler rb.CheckedChanged, Sub(s, e)
                                                   If CType(s, RadioButton).Checked Then CheckItem(CType(s, RadioButton).Tag)
                                               End Sub
