@@ -14,6 +14,11 @@ Namespace Infragistics.Win.Misc
         HeaderSolid
     End Enum
 
+    Public Class UltraButton
+        Inherits Button
+        Public Shadows Property Appearance As New Appearance
+    End Class
+
     Public Class UltraLabel
         Inherits Label
         Public Shadows Property Appearance As New Appearance
@@ -21,16 +26,6 @@ Namespace Infragistics.Win.Misc
         Public Property BorderStyleOuter As UIElementBorderStyle
         Public Property ImageSize As Size
         Public Property UseAppStyling As Boolean
-    End Class
-
-    Public Class UltraButton
-        Inherits Button
-        Public Shadows Property Appearance As New Appearance
-        Public Property ButtonStyle As UIElementButtonStyle
-        Public Property ImageSize As Size
-        Public Property ShowFocusRect As Boolean
-        Public Property UseAppStyling As Boolean
-        Public Property UseOsThemes As DefaultableBoolean
     End Class
 
     ''' <summary>A panel whose child controls go in ClientArea.</summary>
@@ -183,7 +178,6 @@ End Namespace
 
 Namespace Infragistics.Win.UltraWinSchedule.CalendarCombo
     Public Class DateButton
-        Public Property Caption As String
     End Class
 End Namespace
 
@@ -202,7 +196,6 @@ Namespace Infragistics.Win.UltraWinSchedule
         Public ReadOnly Property DateButtons As New List(Of CalendarCombo.DateButton)
         Public Property NonAutoSizeHeight As Integer
         Public Property YearScrollButtonsVisible As DefaultableBoolean
-        Public Property Appearance As New Appearance
 
         Public Shadows Property Value As Object
             Get

@@ -144,14 +144,11 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property AllowUpdate As DefaultableBoolean
         Public Property BorderStyleRow As UIElementBorderStyle
         Public Property BorderStyleRowSelector As UIElementBorderStyle
-        Public Property BorderStyleCell As UIElementBorderStyle
-        Public Property BorderStyleHeader As UIElementBorderStyle
         Public Property CardAreaAppearance As New Appearance
         Public Property HeaderAppearance As New Appearance
         Public Property RowAppearance As New Appearance
         Public Property RowSelectorAppearance As New Appearance
         Public Property SelectedRowAppearance As New Appearance
-        Public Property CellAppearance As New Appearance
         Public Property RowSelectorWidth As Integer
         Public Property RowSpacingAfter As Integer
         Public Property RowSpacingBefore As Integer
@@ -177,8 +174,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property RowConnectorColor As Color
         Public Property RowConnectorStyle As RowConnectorStyle
         Public Property UseFixedHeaders As Boolean
-        Public Property MaxColScrollRegions As Integer
-        Public Property MaxRowScrollRegions As Integer
 
         ''' <summary>A band given by the designer takes the place of band 0.</summary>
         Private Class SerializedBands
@@ -201,11 +196,6 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Public ReadOnly Property Column As UltraGridColumn
-        Public ReadOnly Property Row As UltraGridRow
-            Get
-                Return _row
-            End Get
-        End Property
 
         Public Property Value As Object
             Get
@@ -258,11 +248,6 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return New UltraGridCell(_row, _row.Grid.DisplayLayout.Bands(0).Columns(key))
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _row.Grid.DisplayLayout.Bands(0).Columns.Count
-            End Get
-        End Property
     End Class
 
     Public Class UltraGridRow
@@ -272,7 +257,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Me.Index = index
             Cells = New CellsCollection(Me)
         End Sub
-        Public ReadOnly Property Index As Integer
+        Friend ReadOnly Index As Integer
         Public ReadOnly Property Cells As CellsCollection
         Friend ReadOnly Property DataRow As DataRow
             Get

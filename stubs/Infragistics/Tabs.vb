@@ -62,7 +62,6 @@ Namespace Infragistics.Win.UltraWinTabControl
 
     Public Class UltraTabPageControl
         Inherits Panel
-        Public Property Tab As UltraTab
     End Class
 
     Public Class UltraTabSharedControlsPage
@@ -73,7 +72,6 @@ Namespace Infragistics.Win.UltraWinTabControl
         Friend Owner As UltraTabControl
         Friend ReadOnly Button As New RadioButton With {.Appearance = System.Windows.Forms.Appearance.Button,
             .AutoSize = True, .TextAlign = ContentAlignment.MiddleCenter}
-        Private _page As UltraTabPageControl
 
         Public Sub New()
             AddHandler Button.CheckedChanged, Sub(s, e)
@@ -94,14 +92,6 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Property
 
         Public Property TabPage As UltraTabPageControl
-            Get
-                Return _page
-            End Get
-            Set(value As UltraTabPageControl)
-                _page = value
-                If value IsNot Nothing Then value.Tab = Me
-            End Set
-        End Property
 
         Public Property Selected As Boolean
             Get
@@ -112,13 +102,6 @@ Namespace Infragistics.Win.UltraWinTabControl
             End Set
         End Property
 
-        Public ReadOnly Property Index As Integer
-            Get
-                Return If(Owner Is Nothing, -1, Owner.Tabs.IndexOf(Me))
-            End Get
-        End Property
-
-        Public Property Key As String
         Public Property Appearance As New Appearance
         Public Property ActiveAppearance As New Appearance
         Public Property SelectedAppearance As New Appearance
@@ -244,16 +227,14 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public Property Style As UltraTabControlStyle
         Public Property TabButtonStyle As UIElementButtonStyle
         Public Property TabLayoutStyle As UltraWinTabs.TabLayoutStyle
-        Public Property TextOrientation As UltraWinTabs.TextOrientation
         Public Property UseFlatMode As DefaultableBoolean
-        Public Property UseOsThemes As DefaultableBoolean
         Public Property ViewStyle As ViewStyle
         Public Property ImageSize As Size
         Public Property MinTabWidth As Integer
         Public Property TabSize As Size
         Public Property TabsPerRow As Integer
+        Public Property TextOrientation As UltraWinTabs.TextOrientation
         Public Property ShowTabListButton As DefaultableBoolean
-        Public Property UseAppStyling As Boolean
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
