@@ -190,8 +190,19 @@ Namespace Infragistics.Win.UltraWinSchedule
         Inherits DateTimePicker
         Implements ISupportInitialize
 
-        Private _empty As Boolean = True
+        Private _empty As Boolean
         Private _clearing As Boolean
+
+        Public Sub New()
+            ShowBlank(True)
+        End Sub
+
+        ''' <summary>A combo without a value shows no date.</summary>
+        Private Sub ShowBlank(blank As Boolean)
+            _empty = blank
+            CustomFormat = " "
+            Format = If(blank, DateTimePickerFormat.Custom, DateTimePickerFormat.Short)
+        End Sub
 
         Public ReadOnly Property DateButtons As New List(Of CalendarCombo.DateButton)
         Public Property NonAutoSizeHeight As Integer
@@ -203,12 +214,12 @@ Namespace Infragistics.Win.UltraWinSchedule
             End Get
             Set(value As Object)
                 If value Is Nothing OrElse value Is DBNull.Value OrElse value.ToString = "" Then
-                    _empty = True
+                    ShowBlank(True)
                     _clearing = True
                     OnValueChanged(EventArgs.Empty)
                     _clearing = False
                 Else
-                    _empty = False
+                    ShowBlank(False)
                     Dim d As Date = CDate(value)
                     If MyBase.Value = d Then OnValueChanged(EventArgs.Empty) Else MyBase.Value = d
                 End If
@@ -218,14 +229,14 @@ Namespace Infragistics.Win.UltraWinSchedule
         Protected Overrides Sub OnCloseUp(e As EventArgs)
             ' Picking a date, even the one already shown, gives the combo a value.
             If _empty Then
-                _empty = False
+                ShowBlank(False)
                 OnValueChanged(EventArgs.Empty)
             End If
             MyBase.OnCloseUp(e)
         End Sub
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)
-            If Not _clearing Then _empty = False
+            If Not _clearing AndAlso _empty Then ShowBlank(False)
             MyBase.OnValueChanged(e)
         End Sub
 
