@@ -13,18 +13,22 @@ Public Class WqiTests
         Return f.dgwqi.Rows.Select(Function(r) String.Join(" ", {"Station", "Index Period", "F1", "F2", "F3", "CCME WQI", "WQI Category", "Total Tests", "Number of Failed Tests"}.Select(Function(k) r.Cells(k).Text))).ToArray()
     End Function
 
+    Private Shared Function Periods(f As Form1) As String()
+        Return f.loadIndexdrop.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+    End Function
+
     <Fact>
     Public Sub IndexPeriodsListTheDataYears()
         Using f = Matched()
             f.IndexPeriodOpt.Value = "One Year"
-            Assert.Equal({"2013", "2014", "2015", "2016"}, f.loadIndexdrop.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
+            Assert.Equal({"2013", "2014", "2015", "2016"}, Periods(f))
             Assert.Equal("Index Period: 2013", f.cursettlbl5.Text)
             f.IndexPeriodOpt.Value = "Three Years"
-            Assert.Equal({"2013-2015", "2014-2016"}, f.loadIndexdrop.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
+            Assert.Equal({"2013-2015", "2014-2016"}, Periods(f))
             f.loadIndexdrop.SelectedIndex = 1
             Assert.Equal("Index Period: 2014-2016", f.cursettlbl5.Text)
             f.IndexPeriodOpt.Value = "All Years"
-            Assert.Equal({"2013-2016"}, f.loadIndexdrop.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
+            Assert.Equal({"2013-2016"}, Periods(f))
             Assert.Equal("Index Period: 2013-2016", f.cursettlbl5.Text)
         End Using
     End Sub

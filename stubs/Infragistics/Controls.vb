@@ -98,22 +98,16 @@ Namespace Infragistics.Win.UltraWinEditors
         Inherits FlowLayoutPanel
         Implements ISupportInitialize
 
-        Private ReadOnly _items As New ValueListItemsCollection
         Private _checked As ValueListItem
         Private _spacing As Integer
 
         Public Event ValueChanged As EventHandler
 
         Public Sub New()
-            WrapContents = True
             UIElement = New UIElement(AddressOf RebuildButtons)
         End Sub
 
-        Public ReadOnly Property Items As ValueListItemsCollection
-            Get
-                Return _items
-            End Get
-        End Property
+        Public ReadOnly Property Items As New ValueListItemsCollection
         Public ReadOnly Property UIElement As UIElement
         Public Property Appearance As New Appearance
         Public Property BackColorInternal As Color
@@ -136,7 +130,7 @@ Namespace Infragistics.Win.UltraWinEditors
             End Get
             Set(value As Object)
                 Dim found As ValueListItem = Nothing
-                For Each entry In _items
+                For Each entry In Items
                     If Object.Equals(entry.DataValue, value) Then found = entry
                 Next
                 CheckItem(found)
@@ -155,7 +149,7 @@ Namespace Infragistics.Win.UltraWinEditors
         Private Sub RebuildButtons()
             SuspendLayout()
             Controls.Clear()
-            For Each entry In _items
+            For Each entry In Items
                 Dim rb As New RadioButton With {.Text = entry.DisplayText, .Tag = entry, .AutoSize = True,
                     .Checked = entry Is _checked, .UseMnemonic = UseMnemonics,
                     .Margin = New Padding(3, 0, 3 + _spacing, 0)}
@@ -191,7 +185,6 @@ Namespace Infragistics.Win.UltraWinSchedule
         Implements ISupportInitialize
 
         Private _empty As Boolean
-        Private _clearing As Boolean
 
         Public Sub New()
             ShowBlank(True)
@@ -215,9 +208,7 @@ Namespace Infragistics.Win.UltraWinSchedule
             Set(value As Object)
                 If value Is Nothing OrElse value Is DBNull.Value OrElse value.ToString = "" Then
                     ShowBlank(True)
-                    _clearing = True
-                    OnValueChanged(EventArgs.Empty)
-                    _clearing = False
+                    MyBase.OnValueChanged(EventArgs.Empty)
                 Else
                     ShowBlank(False)
                     Dim d As Date = CDate(value)
@@ -236,7 +227,7 @@ Namespace Infragistics.Win.UltraWinSchedule
         End Sub
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)
-            If Not _clearing AndAlso _empty Then ShowBlank(False)
+            If _empty Then ShowBlank(False)
             MyBase.OnValueChanged(e)
         End Sub
 

@@ -57,10 +57,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _style As ColumnStyle
         Private _valueList As ValueList
 
-        Friend Sub New(key As String, caption As String, grid As UltraGrid)
+        Friend Sub New(key As String, grid As UltraGrid)
             Me.Key = key
             Me.Grid = grid
-            Header = New ColumnHeader(Me) With {.Caption = caption}
+            Header = New ColumnHeader(Me) With {.Caption = key}
         End Sub
 
         Public ReadOnly Property Key As String
@@ -363,7 +363,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 band.Columns.Clear()
                 If _view IsNot Nothing Then
                     For Each dc As DataColumn In _view.Table.Columns
-                        band.Columns.Add(New UltraGridColumn(dc.ColumnName, dc.ColumnName, Me))
+                        band.Columns.Add(New UltraGridColumn(dc.ColumnName, Me))
                     Next
                 End If
                 MyBase.DataSource = value
@@ -400,6 +400,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Return Nothing
         End Function
 
+        ''' <summary>The cell of a bound row under a DataGridView event, or Nothing.</summary>
+        Private Function CellAt(columnIndex As Integer, rowIndex As Integer) As UltraGridCell
+            Dim c = ColumnAt(columnIndex)
+            If c Is Nothing OrElse rowIndex < 0 OrElse rowIndex >= Rows.Count Then Return Nothing
+            Return Rows(rowIndex).Cells(c.Key)
+        End Function
+
         ''' <summary>Applies the columns' settings to the shown columns.</summary>
         Friend Sub SyncColumns()
             For Each gc As DataGridViewColumn In Columns
@@ -421,15 +428,15 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             MyBase.OnCellFormatting(e)
-            Dim c = ColumnAt(e.ColumnIndex)
-            If c Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= Rows.Count Then Return
-            Dim color = CellColor(e.RowIndex, c.Key)
+            Dim cell = CellAt(e.ColumnIndex, e.RowIndex)
+            If cell Is Nothing Then Return
+            Dim color = CellColor(e.RowIndex, cell.Column.Key)
             If Not color.IsEmpty Then e.CellStyle.BackColor = color
-            If c.Style = ColumnStyle.CheckBox Then
+            If cell.Column.Style = ColumnStyle.CheckBox Then
                 e.Value = ""
                 e.FormattingApplied = True
-            ElseIf c.ValueList IsNot Nothing Then
-                e.Value = Rows(e.RowIndex).Cells(c.Key).Text
+            ElseIf cell.Column.ValueList IsNot Nothing Then
+                e.Value = cell.Text
                 e.FormattingApplied = True
             End If
         End Sub
@@ -442,29 +449,28 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
-            Dim c = ColumnAt(e.ColumnIndex)
-            If c Is Nothing OrElse c.Style <> ColumnStyle.CheckBox OrElse e.RowIndex < 0 OrElse e.RowIndex >= Rows.Count Then Return
+            Dim cell = CellAt(e.ColumnIndex, e.RowIndex)
+            If cell Is Nothing OrElse cell.Column.Style <> ColumnStyle.CheckBox Then Return
             e.PaintBackground(e.ClipBounds, False)
             Dim box As New Rectangle(e.CellBounds.X + (e.CellBounds.Width - 14) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 14) \ 2, 14, 14)
-            Dim state = If(IsChecked(Rows(e.RowIndex).Cells(c.Key).Value), ButtonState.Checked, ButtonState.Normal)
+            Dim state = If(IsChecked(cell.Value), ButtonState.Checked, ButtonState.Normal)
             ControlPaint.DrawCheckBox(e.Graphics, box, state Or ButtonState.Flat)
             e.Handled = True
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnCellMouseClick(e)
-            Dim c = ColumnAt(e.ColumnIndex)
-            If c Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= Rows.Count Then Return
-            Dim cell = Rows(e.RowIndex).Cells(c.Key)
-            If c.Style = ColumnStyle.CheckBox Then
+            Dim cell = CellAt(e.ColumnIndex, e.RowIndex)
+            If cell Is Nothing Then Return
+            If cell.Column.Style = ColumnStyle.CheckBox Then
                 cell.Value = Not IsChecked(cell.Value)
-            ElseIf c.IsDropDown Then
+            ElseIf cell.Column.IsDropDown Then
                 ShowList(cell, GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False))
             End If
         End Sub
 
         ''' <summary>Shows the column's value list under the cell; picking an item stores its DataValue.</summary>
-        Friend Sub ShowList(cell As UltraGridCell, bounds As Rectangle)
+        Private Sub ShowList(cell As UltraGridCell, bounds As Rectangle)
             Dim menu As New ContextMenuStrip
             For Each entry In cell.Column.ValueList.SortedItems()
                 Dim picked = entry
@@ -481,9 +487,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
-            Dim c = ColumnAt(e.ColumnIndex)
-            If c Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= Rows.Count Then Return
-            RaiseEvent AfterCellUpdate(Me, New CellEventArgs(Rows(e.RowIndex).Cells(c.Key)))
+            Dim cell = CellAt(e.ColumnIndex, e.RowIndex)
+            If cell IsNot Nothing Then RaiseEvent AfterCellUpdate(Me, New CellEventArgs(cell))
         End Sub
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)

@@ -168,11 +168,7 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Friend Sub TabAdded(tab As UltraTab)
             _strip.Controls.Add(tab.Button)
-            If _selected Is Nothing Then
-                SelectedTab = tab
-            ElseIf tab.TabPage IsNot Nothing Then
-                tab.TabPage.Visible = False
-            End If
+            If _selected Is Nothing Then SelectedTab = tab
         End Sub
 
         Public Property TabOrientation As UltraWinTabs.TabOrientation

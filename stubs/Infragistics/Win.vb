@@ -143,8 +143,6 @@ Namespace Infragistics.Win
 
     ''' <summary>The items of a drop-down: each has a stored DataValue and a shown DisplayText.</summary>
     Public Class ValueList
-        Public Sub New()
-        End Sub
         Public Sub New(key As Integer)
         End Sub
         Public ReadOnly Property ValueListItems As New ValueListItemsCollection
@@ -152,7 +150,7 @@ Namespace Infragistics.Win
         Public Property DisplayStyle As ValueListDisplayStyle
 
         ''' <summary>The DisplayText of the item whose DataValue equals value, or Nothing.</summary>
-        Public Function FindText(value As Object) As String
+        Friend Function FindText(value As Object) As String
             If value Is Nothing OrElse value Is DBNull.Value Then Return Nothing
             For Each entry In ValueListItems
                 If entry.DataValue IsNot Nothing AndAlso entry.DataValue.ToString = value.ToString Then Return entry.DisplayText
@@ -161,12 +159,10 @@ Namespace Infragistics.Win
         End Function
 
         ''' <summary>The items in the order SortStyle asks for.</summary>
-        Public Function SortedItems() As List(Of ValueListItem)
+        Friend Function SortedItems() As List(Of ValueListItem)
             Dim items As New List(Of ValueListItem)(ValueListItems)
             If SortStyle = ValueListSortStyle.Ascending Then
                 items = items.OrderBy(Function(i) i.DisplayText, StringComparer.CurrentCultureIgnoreCase).ToList()
-            ElseIf SortStyle = ValueListSortStyle.Descending Then
-                items = items.OrderByDescending(Function(i) i.DisplayText, StringComparer.CurrentCultureIgnoreCase).ToList()
             End If
             Return items
         End Function

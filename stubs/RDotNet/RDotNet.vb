@@ -2,29 +2,23 @@
 ' calls is here. The evaluation is handed on to R itself (Debian's r-base-core), run as one child
 ' process that keeps its state between calls; an R error raises an exception.
 Imports System.Globalization
-Imports System.IO
-Imports System.Text
 
 Namespace RDotNet
 
     ''' <summary>A numeric matrix read from R, indexed (row, column).</summary>
     Public Class NumericMatrix
         Private ReadOnly _values As Double()
-        Private ReadOnly _rows As Integer
+        Private ReadOnly _rows, _columns As Integer
 
         Friend Sub New(values As Double(), rows As Integer, columns As Integer)
             _values = values
             _rows = rows
-            RowCount = rows
-            ColumnCount = columns
+            _columns = columns
         End Sub
-
-        Public ReadOnly Property RowCount As Integer
-        Public ReadOnly Property ColumnCount As Integer
 
         Default Public ReadOnly Property Item(row As Integer, column As Integer) As Double
             Get
-                If row < 0 OrElse row >= RowCount OrElse column < 0 OrElse column >= ColumnCount Then
+                If row < 0 OrElse row >= _rows OrElse column < 0 OrElse column >= _columns Then
                     Throw New IndexOutOfRangeException()
                 End If
                 ' R keeps a matrix column by column.
@@ -35,18 +29,15 @@ Namespace RDotNet
 
     ''' <summary>The value an evaluation gave back.</summary>
     Public Class SymbolicExpression
-        Private ReadOnly _values As Double()
-        Private ReadOnly _rows, _columns As Integer
+        Private ReadOnly _matrix As NumericMatrix
 
-        Friend Sub New(values As Double(), rows As Integer, columns As Integer)
-            _values = values
-            _rows = rows
-            _columns = columns
+        Friend Sub New(matrix As NumericMatrix)
+            _matrix = matrix
         End Sub
 
         Public Function AsNumericMatrix() As NumericMatrix
-            If _values Is Nothing Then Throw New InvalidCastException("The R value is not numeric.")
-            Return New NumericMatrix(_values, _rows, _columns)
+            If _matrix Is Nothing Then Throw New InvalidCastException("The R value is not numeric.")
+            Return _matrix
         End Function
     End Class
 
@@ -83,7 +74,7 @@ Namespace RDotNet
                 ".rdn <- tryCatch(list(ok = TRUE, v = eval(parse(text = " & quoted & "), envir = globalenv())), " &
                 "error = function(e) list(ok = FALSE, v = conditionMessage(e))); " &
                 "local({ v <- .rdn$v; if (!.rdn$ok) cat('ERR', gsub('\n', ' ', v), '\n') " &
-                "else if ((is.numeric(v) || is.logical(v)) && length(v) > 0) { d <- dim(v); if (length(d) != 2) d <- c(length(v), 1); " &
+                "else if (is.numeric(v) && length(v) > 0) { d <- dim(v); if (length(d) != 2) d <- c(length(v), 1); " &
                 "cat('NUM', d[1], d[2], format(as.vector(v), digits = 17), '\n') } else cat('NIL\n'); flush(stdout()) })")
             Dim line = _process.StandardOutput.ReadLine()
             If line Is Nothing Then Throw New InvalidOperationException("R has stopped.")
@@ -95,16 +86,14 @@ Namespace RDotNet
                     Dim rows = Integer.Parse(parts(1), CultureInfo.InvariantCulture)
                     Dim cols = Integer.Parse(parts(2), CultureInfo.InvariantCulture)
                     Dim values = parts.Skip(3).Select(Function(p) ParseNumber(p)).ToArray()
-                    Return New SymbolicExpression(values, rows, cols)
+                    Return New SymbolicExpression(New NumericMatrix(values, rows, cols))
                 Case Else
-                    Return New SymbolicExpression(Nothing, 0, 0)
+                    Return New SymbolicExpression(Nothing)
             End Select
         End Function
 
         Private Shared Function ParseNumber(text As String) As Double
             Select Case text
-                Case "TRUE" : Return 1
-                Case "FALSE" : Return 0
                 Case "Inf" : Return Double.PositiveInfinity
                 Case "-Inf" : Return Double.NegativeInfinity
             End Select
