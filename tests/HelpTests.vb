@@ -1,36 +1,45 @@
+Imports System.ComponentModel
 Imports System.Reflection
 
 Public Class HelpTests
+    ''' <summary>
+    ''' The Win32 error that Process.Start raised in the handler: Mono refuses every document with
+    ''' 5 (access denied) once the file is found, and says 2 when it is missing.
+    ''' </summary>
+    Private Shared Function StartError(open As Action) As Integer
+        Dim e = Record.Exception(open)
+        While TypeOf e Is TargetInvocationException
+            e = e.InnerException
+        End While
+        Return CType(e, Win32Exception).NativeErrorCode
+    End Function
+
     <Fact>
-    Public Sub HelpItemsAndLinksOpenThePdfBesideTheProgramInTheUserLanguage()
-        ' The PDF viewer is replaced by a script that notes the file it is asked to open.
-        Dim log = ExportTests.TempFile("opened.txt")
-        Dim viewer = Path.Combine(Path.GetDirectoryName(log), "viewer")
-        System.IO.File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & log & "'" & vbLf)
-        Process.Start("chmod", "+x " & viewer).WaitForExit()
-        Environment.SetEnvironmentVariable("BROWSER", viewer)
+    Public Sub HelpItemsAndLinksStartThePdfBesideTheProgramInTheUserLanguage()
         Using f = NewForm()
-            Dim expected As New List(Of String)
+            Dim onLinkClicked = GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim items As New Dictionary(Of String, Action) From {
+                {"About", AddressOf f.AboutToolStripMenuItem.PerformClick},
+                {"Requirements", AddressOf f.UsingCalculatorToolStripMenuItem.PerformClick},
+                {"R_Prog_Instruction", AddressOf f.CIInstallToolStripMenuItem.PerformClick},
+                {"Disclaimer", AddressOf f.DisclaimerToolStripMenuItem.PerformClick},
+                {"Acknowledgement", AddressOf f.AcknowledgementsToolStripMenuItem.PerformClick},
+                {"ImportWQMDat", Sub() onLinkClicked.Invoke(f.importlnklbl, {New LinkLabelLinkClickedEventArgs(f.importlnklbl.Links(0))})},
+                {"ParamAndGL", Sub() onLinkClicked.Invoke(f.gllnklbl, {New LinkLabelLinkClickedEventArgs(f.gllnklbl.Links(0))})}}
             For Each language In {"en", "fr"}
                 If language = "fr" Then f.FrenchToolStripMenuItem.PerformClick()
-                f.AboutToolStripMenuItem.PerformClick()
-                f.UsingCalculatorToolStripMenuItem.PerformClick()
-                f.CIInstallToolStripMenuItem.PerformClick()
-                f.DisclaimerToolStripMenuItem.PerformClick()
-                f.AcknowledgementsToolStripMenuItem.PerformClick()
-                For Each link In {f.importlnklbl, f.gllnklbl}
-                    GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                For Each item In items
+                    Dim pdf = Path.Combine(Application.StartupPath, $"{item.Key}_{language}.pdf")
+                    Assert.Equal(5, StartError(item.Value))
+                    ' Without its file the same item finds nothing: it names exactly that file.
+                    System.IO.File.Move(pdf, pdf & ".away")
+                    Try
+                        Assert.Equal(2, StartError(item.Value))
+                    Finally
+                        System.IO.File.Move(pdf & ".away", pdf)
+                    End Try
                 Next
-                expected.AddRange({"About", "Requirements", "R_Prog_Instruction", "Disclaimer", "Acknowledgement", "ImportWQMDat", "ParamAndGL"}.Select(Function(d) $"{d}_{language}.pdf"))
             Next
-            Dim opened As String() = {}
-            For i = 1 To 100
-                If System.IO.File.Exists(log) Then opened = System.IO.File.ReadAllLines(log)
-                If opened.Length >= expected.Count Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal(expected.OrderBy(Function(s) s), opened.Select(Function(p) Path.GetFileName(p)).OrderBy(Function(s) s))
-            Assert.All(opened, Sub(p) Assert.Equal(Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory).TrimEnd("/"c), Path.GetDirectoryName(p)))
         End Using
     End Sub
 End Class

@@ -32,6 +32,10 @@ Public Class LanguageTests
                 Assert.Equal({"ST-1", "2013-2016", "100", "33,9", "55,3", "31,2"},
                              {"Station", "Période de l'Indice", "F1", "F2", "F3", "IQE du CCME"}.Select(Function(k) f.dgwqi.Rows(0).Cells(k).Text).ToArray())
                 Assert.Equal("Pourcentage raté", f.dgParOutput.Rows(3).Cells(0).Text)
+                f.DetLimitOpt.Value = "la limite de détection"
+                Run(f, Sub() Click(f.CIbtn))
+                Assert.Equal({"Station No.", "F1", "F2", "F3", "IQE", "Intervalles de confiance"}, GuidelineTests.Keys(f.dgCIRow))
+                Assert.Equal("0,01", f.dgCIInputData.Rows(2).Cells("CADMIUM").Text)
                 Dim file = ExportTests.TempFile("WQIResults.xlsx")
                 Run(f, Sub() Click(f.ExpExcelbtn), file)
                 Assert.Equal({"Données", "Recommandation", "Couplage des paramètres", "Sortie du compte-rendu", "Sortie des paramètres", "Sortie des données", "Intervalle de confiance", "Données IC"},
