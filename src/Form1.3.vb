@@ -208,6 +208,7 @@ Partial Public Class Form1
                 End If
 
             End If
+            lblPMWarn.Visible = lblPMWarn.Text <> ""
 
         Catch ex As Exception
         End Try

@@ -89,14 +89,17 @@ Public Class GuidelineTests
     Public Sub LoadingAMatchingFileAppliesItsRenames()
         Using f = Loaded("wq_data.csv", "guidelines.csv")
             f.GLselectchk.Checked = True
+            f.WQIUTC.Tabs(2).Selected = True
             Run(f, Sub() Click(f.loadPMbtn), Sample("parmatch.xlsx"))
             Assert.Equal("", f.lblPMWarn.Text)
             Assert.Contains("NITRATE", Keys(f.dgData))
             Assert.Equal("2 parameters did not match!", f.lblUnmatchedParWarn.Text)
             Run(f, Sub() Click(f.loadPMbtn), Sample("guidelines.xlsx"))
             Assert.Equal("Invalid Parameter Matching file", f.lblPMWarn.Text)
+            Assert.True(f.lblPMWarn.Visible)
             Run(f, Sub() Click(f.loadPMbtn), New String() {Nothing})
             Assert.Equal("Please select an Excel Input File", f.lblPMWarn.Text)
+            Assert.True(f.lblPMWarn.Visible)
         End Using
     End Sub
 End Class

@@ -41,6 +41,7 @@ Public Class WqiTests
             Assert.Equal("Input file: " & Sample("wq_data.csv"), f.cursettlbl2.Text)
             Assert.Equal("Guideline file: " & Sample("guidelines.csv"), f.cursettlbl3.Text)
             Assert.Equal("Index Period: 2013-2016", f.cursettlbl5.Text)
+            Assert.True(f.cssc.Bottom <= f.cursettlbl5.Top, "the index period is covered by cssc")
             Assert.True(f.cursettlbl4.Visible)
             Assert.Equal("Parameter Matching", f.cursettlbl4.Text)
             Dim card = f.dgPMAll1.Rows(0)

@@ -47,6 +47,12 @@ Namespace Infragistics.Win.Misc
         Public Property Appearance As New Appearance
         Public Property BorderStyle As GroupBoxBorderStyle
         Public Property HeaderBorderStyle As UIElementBorderStyle
+        ''' <summary>The children take the whole client area: no room is kept for a caption or border.</summary>
+        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
+            Get
+                Return ClientRectangle
+            End Get
+        End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
