@@ -91,8 +91,7 @@ Public Class CI
         End If
         '' For each unique station "arrstn" collection selects each row grouped by station number
         For Each selstatn In arrstn
-            selstatn = selstatn.ToString.Replace("'", "''") 'replace all single quotes with doubled quotes for a query
-            indat.DefaultView.RowFilter = "Station = '" & selstatn & "'"
+            indat.DefaultView.RowFilter = "Station = '" & selstatn.ToString.Replace("'", "''") & "'" 'replace all single quotes with doubled quotes for a query
 
             GetConfidenceInterval(selstatn, indat.DefaultView.ToTable, ltdet, lang)
 
@@ -167,6 +166,7 @@ Public Class CI
 
                     Catch ex As Exception
                         MsgBox("Error at these values 1 i= " & kinc & " j= " & jinc & " value= " & fnctable.Rows(jinc)(kinc), MsgBoxStyle.Information, "CI Message")
+                        enginer.Evaluate("dtObj<-NA")
 
 
                     End Try
@@ -176,6 +176,7 @@ Public Class CI
 
                     Catch ex As Exception
                         MsgBox("Error at these values 2 i= " & kinc & " j= " & jinc & " value= " & fnctable.Rows(jinc)(kinc), MsgBoxStyle.Information, "CI Message")
+                        enginer.Evaluate("dtObj<-append(dtObj, NA)")
 
                     End Try
                 End If
@@ -232,6 +233,7 @@ Public Class CI
                 column.DataType = System.Type.GetType("System.String")
                 column.ColumnName = outputtable.Columns.Item(ic + 1).ColumnName
                 column.Caption = outputtable.Columns.Item(ic + 1).ColumnName
+                column.DefaultValue = "NA" '' a cell that gets no ratio below is no test
                 column.ReadOnly = False
                 column.Unique = False
                 ftable.Columns.Add(column)

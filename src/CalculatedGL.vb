@@ -390,10 +390,9 @@ Public Class CalculatedGL
                                 '################################################################## AMMONIA - CATEGORY 3
                             ElseIf UCase(glspecial.Rows(j).Item("EXCEED_IF")) = UCase("compute") Then
                                 Dim ammoniavalue As String
-                                ' Calc_Ammonia runs before the empty-value check, so an empty or
-                                ' non-numeric pH or temp throws even when the ammonia value is
-                                ' empty. Temperature is read from inpdat, where spaces are not
-                                ' removed.
+                                ' Calc_Ammonia runs before the empty-value check; an empty or
+                                ' non-numeric pH or temp gives the fraction 1.81. Temperature is
+                                ' read from inpdat, where spaces are not removed.
                                 ammoniavalue = Calc_Ammonia(indatstr.Rows(k)(counterColl), indatstr.Rows(k).Item("pH").ToString.ToLower, inpdat.Rows(k).Item("temp").ToString.ToLower)
                                 ' Only a value that does not start with "l" or "<" is scaled by
                                 ' the fraction; below-detection values keep their text. The
@@ -579,7 +578,7 @@ Public Class CalculatedGL
 
                             ' For a lower limit the ratio is limit / value. Example: limit 6.5 and
                             ' value 5 give 1.3 and an excursion of 0.3. A measured zero gives an
-                            ' infinite ratio, not an exception.
+                            ' infinite ratio, so the limit itself is added as the excursion.
                             If CDbl(indatstr.Rows(rowIndex)(counterColl)) < CDbl(tempString(1)) Then
 
                                 Dim percentage As Double = (CDbl(tempString(1)) / CDbl(indatstr.Rows(rowIndex)(counterColl)))
@@ -594,6 +593,8 @@ Public Class CalculatedGL
 
                                 If CDbl(tempString(1)) = 0 Then
                                     sumExcursion = sumExcursion + CDbl(indatstr.Rows(rowIndex)(counterColl))
+                                ElseIf CDbl(indatstr.Rows(rowIndex)(counterColl)) = 0 Then
+                                    sumExcursion = sumExcursion + CDbl(tempString(1))
                                 Else
                                     sumExcursion = sumExcursion + (CDbl(tempString(1)) / CDbl(indatstr.Rows(rowIndex)(counterColl))) - 1
                                 End If
@@ -624,6 +625,8 @@ Public Class CalculatedGL
 
                                 If CDbl(tempString(0)) = 0 Then
                                     sumExcursion = sumExcursion + CDbl(indatstr.Rows(rowIndex)(counterColl))
+                                ElseIf CDbl(indatstr.Rows(rowIndex)(counterColl)) = 0 Then
+                                    sumExcursion = sumExcursion + CDbl(tempString(0))
                                 Else
                                     sumExcursion = sumExcursion + (CDbl(tempString(0)) / CDbl(indatstr.Rows(rowIndex)(counterColl))) - 1
                                 End If
@@ -775,7 +778,7 @@ Public Class CalculatedGL
 
         Dim Co As Double
 
-        If Not IsNumeric(CDbl(pH)) Or Not IsNumeric(CDbl(temp)) Then
+        If Not IsNumeric(pH) Or Not IsNumeric(temp) Then
             Return 1.81
         End If
 
@@ -1092,12 +1095,12 @@ Public Class CalculatedGL
         End If
     End Sub
     ''' <summary>
-    ''' Only the sample's month and day are used, placed in the end date's year, so the sample's own
-    ''' year plays no part. A 29 February sample throws when that year is not a leap year; the
-    ''' caller's Catch reports it.
+    ''' Only the sample's month and day are used, placed in the start date's year from the start
+    ''' month on and in the end date's year before it, so the sample's own year plays no part. A 29
+    ''' February sample throws when that year is not a leap year; the caller's Catch reports it.
     ''' </summary>
     Public Function IsInRange(dateToCheck As Date) As Boolean
-        Dim convert As New Date(enddate.Year, dateToCheck.Month, dateToCheck.Day)
+        Dim convert As New Date(If(dateToCheck.Month >= startdate.Month, startdate.Year, enddate.Year), dateToCheck.Month, dateToCheck.Day)
         If convert >= startdate And convert <= enddate Then
             Return True
         End If

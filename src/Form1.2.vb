@@ -80,10 +80,9 @@ Partial Public Class Form1
                 Select Case OpenFD.FilterIndex
                     Case 1
 
-                        strExt = Path.GetExtension(inp.fName)
-                        ' Only all-lower or all-upper Excel extensions are read as workbooks; any
-                        ' other extension, including mixed case such as ".Xlsx", goes to the CSV
-                        ' reader.
+                        strExt = Path.GetExtension(inp.fName).ToLower
+                        ' Excel extensions, in any case, are read as workbooks; any other
+                        ' extension goes to the CSV reader.
                         If strExt = ".xls" Or strExt = ".xlsx" Or strExt = ".XLS" Or strExt = ".XLSX" Then
                             loadTblDrop.DisplayMember = "TABLE_NAME"
                             loadTblDrop.DataSource = inp.GetSheetName()
@@ -297,7 +296,7 @@ Partial Public Class Form1
 
             Dim strExt As String
 
-            strExt = Path.GetExtension(glnametxt.Text)
+            strExt = Path.GetExtension(glnametxt.Text).ToLower
 
             Dim glfile As New DataTable
             ' The Excel guideline file is read twice, once for the grid and once into glfile.

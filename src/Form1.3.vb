@@ -211,6 +211,11 @@ Partial Public Class Form1
             lblPMWarn.Visible = lblPMWarn.Text <> ""
 
         Catch ex As Exception
+            If inp.CheckLanguage = "Français" Then
+                lblPMWarn.Text = "Fichier invalide d'appariement de paramètres"
+            Else : lblPMWarn.Text = "Invalid Parameter Matching file"
+            End If
+            lblPMWarn.Visible = True
         End Try
 
         ' Runs whether or not the load above succeeded or threw, so the grids are always rebuilt

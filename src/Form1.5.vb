@@ -188,12 +188,9 @@ Partial Public Class Form1
 
                     calGL.IndexPeriod = season
                     ' Doubling single quotes keeps a name like O'Neil valid inside the RowFilter
-                    ' literal. calGL.StationName later gets this escaped form, with the quotes
-                    ' doubled.
-                    sStationName = sStationName.ToString.Replace("'", "''")
-
+                    ' literal, while calGL.StationName later gets the name as it is.
                     ' Year is compared as text, so season must equal the Year value exactly.
-                    dtCopyIn.DefaultView.RowFilter = "Station = '" & sStationName & "' AND Year = '" & season & "'"
+                    dtCopyIn.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year = '" & season & "'"
                     dtIn = dtCopyIn.DefaultView.ToTable
 
                     ' Copy gives calGL its own rows, separate from the filtered table.
@@ -250,13 +247,12 @@ Partial Public Class Form1
                         dtIn_gl = inp.AddYear
 
                         calGL.IndexPeriod = season
-                        sStationName = sStationName.ToString.Replace("'", "''")
 
                         ' season must be "YYYY?YYYY". For "2005-2007" the filter keeps years
                         ' '2005' through '2007', both ends included. These are text comparisons,
                         ' which order correctly only for four-digit years. A season shorter than
                         ' nine characters makes Substring throw.
-                        dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
+                        dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
                         dtData = dtIn_gl.DefaultView.ToTable
 
                         calGL.Indata = dtData.Copy
@@ -309,11 +305,10 @@ Partial Public Class Form1
                             dtIn_gl = inp.AddYear
 
                             calGL.IndexPeriod = season
-                            sStationName = sStationName.ToString.Replace("'", "''")
 
                             ' All Years uses the same range parsing, so the dropdown text must
                             ' also be a nine-character year span here.
-                            dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
+                            dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
                             dtData = dtIn_gl.DefaultView.ToTable
                             calGL.Indata = dtData.Copy
                             calGL.CopyInputData()
@@ -364,10 +359,9 @@ Partial Public Class Form1
                 dtIn_gl = inp.AddYear
                 calGL.IndexPeriod = season
                 'prevent station name include special char....like'.
-                sStationName = sStationName.ToString.Replace("'", "''")
 
                 ' Both date bounds are inclusive.
-                dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName & "' AND Date >= '" & inp.StartDate.ToString & "' AND Date <= '" & inp.EndDate.ToString & "'"
+                dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Date >= '" & inp.StartDate.ToString & "' AND Date <= '" & inp.EndDate.ToString & "'"
 
                 dtData = dtIn_gl.DefaultView.ToTable
 

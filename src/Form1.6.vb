@@ -105,11 +105,9 @@ Partial Public Class Form1
       Dim FileName As String = "WQIResults"
       Dim ExtFile As String
 
-      ExtFile = System.IO.Path.GetExtension(inp.fName)
+      ExtFile = System.IO.Path.GetExtension(inp.fName).ToLower
 
-      ' The input file's extension picks the output layout. Only all-lowercase or all-uppercase
-      ' spellings match, so an extension such as ".Xlsx" matches no branch and nothing is saved or
-      ' reported.
+      ' The input file's extension, in any case, picks the output layout.
       If ExtFile = ".xls" Or ExtFile = ".XLS" Or ExtFile = ".xlsx" Or ExtFile = ".XLSX" Then
         If ExtFile = ".xlsx" Or ExtFile = ".XLSX" Then
           ' Only .xlsx switches to the Excel 2007 format. For .xls the workbook keeps its default
@@ -146,7 +144,8 @@ Partial Public Class Form1
           Xlworksheet = Xlworkbook.Worksheets.Add("Données IC")
           Xlworkbook.WindowOptions.SelectedWorksheet = Xlworkbook.Worksheets("Données IC")
           dgExcel.Export(Me.dgCIInputData, Xlworksheet)
-          Xlworkbook.Save(FindSavePath(FileName))
+          Dim SavePath As String = FindSavePath(FileName)
+          If SavePath <> "" Then Xlworkbook.Save(SavePath)
         Else
           Xlworksheet = Xlworkbook.Worksheets.Add("Data")
           Xlworkbook.WindowOptions.SelectedWorksheet = Xlworkbook.Worksheets("Data")
@@ -173,7 +172,8 @@ Partial Public Class Form1
           Xlworksheet = Xlworkbook.Worksheets.Add("CI Data")
           Xlworkbook.WindowOptions.SelectedWorksheet = Xlworkbook.Worksheets("CI Data")
           dgExcel.Export(Me.dgCIInputData, Xlworksheet)
-          Xlworkbook.Save(FindSavePath(FileName))
+          Dim SavePath As String = FindSavePath(FileName)
+          If SavePath <> "" Then Xlworkbook.Save(SavePath)
         End If
       ElseIf ExtFile = ".csv" Or ExtFile = ".CSV" Then
         If inp.CheckLanguage = "Français" Then
@@ -191,7 +191,8 @@ Partial Public Class Form1
           dgExcel.Export(Me.dgCIRow, Xlworksheet, lastExportRow, 0)
           dgExcel.Export(Me.dgCIInputData, Xlworksheet, lastExportRow, 0)
 
-          Xlworkbook.Save(FindSavePathCSV(FileName))
+          Dim SavePath As String = FindSavePathCSV(FileName)
+          If SavePath <> "" Then Xlworkbook.Save(SavePath)
         Else
           Xlworksheet = Xlworkbook.Worksheets.Add("WQI Result Output")
           dgExcel.Export(Me.dgData, Xlworksheet)
@@ -203,7 +204,8 @@ Partial Public Class Form1
           dgExcel.Export(Me.dgDataOutput, Xlworksheet, lastExportRow, 0)
           dgExcel.Export(Me.dgCIRow, Xlworksheet, lastExportRow, 0)
           dgExcel.Export(Me.dgCIInputData, Xlworksheet, lastExportRow, 0)
-          Xlworkbook.Save(FindSavePathCSV(FileName))
+          Dim SavePath As String = FindSavePathCSV(FileName)
+          If SavePath <> "" Then Xlworkbook.Save(SavePath)
         End If
       End If
 
@@ -217,8 +219,8 @@ Partial Public Class Form1
   End Sub
 
   ''' <summary>
-  ''' Suggests "WQIResults" plus the input file's extension and returns the dialog's FileName.
-  ''' AddExtension is off, so the name is used exactly as typed.
+  ''' Suggests "WQIResults" plus the input file's extension and returns the dialog's FileName, or ""
+  ''' when the dialog is cancelled. AddExtension is off, so the name is used exactly as typed.
   ''' </summary>
   Private Function FindSavePath(ByVal fName As String) As String
     Dim ext As String = System.IO.Path.GetExtension(inp.fName)
@@ -227,7 +229,7 @@ Partial Public Class Form1
     SaveFDExcel.AddExtension = False
     SaveFDExcel.OverwritePrompt = True
     SaveFDExcel.FileName = fName + ext
-    SaveFDExcel.ShowDialog()
+    If SaveFDExcel.ShowDialog() <> DialogResult.OK Then Return ""
     Refresh()
     Return SaveFDExcel.FileName
   End Function
@@ -242,7 +244,7 @@ Partial Public Class Form1
     SaveFileDialogCSV.AddExtension = False
     SaveFileDialogCSV.OverwritePrompt = True
     SaveFileDialogCSV.FileName = fName + ext
-    SaveFileDialogCSV.ShowDialog()
+    If SaveFileDialogCSV.ShowDialog() <> DialogResult.OK Then Return ""
     Refresh()
     Return SaveFileDialogCSV.FileName
   End Function
@@ -266,7 +268,8 @@ Partial Public Class Form1
         dgExcel.Export(Me.dgCIRow, Xlworksheet, lastExportRow, 0)
         dgExcel.Export(Me.dgCIInputData, Xlworksheet, lastExportRow, 0)
 
-        Xlworkbook.Save(FindSavePathCSV(FileName))
+        Dim SavePath As String = FindSavePathCSV(FileName)
+        If SavePath <> "" Then Xlworkbook.Save(SavePath)
       Else
         Xlworksheet = Xlworkbook.Worksheets.Add("WQI Result Output")
         dgExcel.Export(Me.dgData, Xlworksheet)
@@ -278,7 +281,8 @@ Partial Public Class Form1
         dgExcel.Export(Me.dgDataOutput, Xlworksheet, lastExportRow, 0)
         dgExcel.Export(Me.dgCIRow, Xlworksheet, lastExportRow, 0)
         dgExcel.Export(Me.dgCIInputData, Xlworksheet, lastExportRow, 0)
-        Xlworkbook.Save(FindSavePathCSV(FileName))
+        Dim SavePath As String = FindSavePathCSV(FileName)
+        If SavePath <> "" Then Xlworkbook.Save(SavePath)
 
       End If
 

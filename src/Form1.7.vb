@@ -101,9 +101,8 @@ Partial Public Class Form1
         glrichtxt.Text = strsgl
         gllnklbl.Text = "Help on configuring guidelines"
         BrowseGLbtn.Text = "Load Guidelines File"
-        ' Sets the caption without touching the checked state. GLselectchk_CheckedChanged writes
-        ' its own wording the next time that state changes.
-        GLselectchk.Text = "Select All Guidelines, or"
+        ' Sets the caption for the checked state without touching it.
+        GLselectchk.Text = If(GLselectchk.Checked, "Deselect All Guidelines", "Select All Guidelines, or")
         glrichtxt1.Text = _
             "Select individual parameters using the check boxes" & _
             Environment.NewLine & Environment.NewLine & _
@@ -279,9 +278,9 @@ Partial Public Class Form1
         glrichtxt.Text = strsgl
         gllnklbl.Text = "Aide pour la configuration des recommandations."
         BrowseGLbtn.Text = "Téléchargez le fichier des recommandations"
-        ' GLselectchk_CheckedChanged replaces this caption with its own French wording the next
-        ' time the checked state changes.
-        GLselectchk.Text = "Sélectionner tous les paramètres, ou"
+        ' GLselectchk_CheckedChanged replaces the unchecked caption with its own French wording the
+        ' next time the checked state changes.
+        GLselectchk.Text = If(GLselectchk.Checked, "Désélectionner toutes les recommandations", "Sélectionner tous les paramètres, ou")
         glrichtxt1.Text = _
             "Sélectionner les paramètres individuels en cliquant les cases à cocher" & _
             Environment.NewLine & Environment.NewLine & _

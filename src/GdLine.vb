@@ -81,9 +81,9 @@ Public Class Gdline
         Dim FilePath As String = glfilename
         Dim StreamObj As FileStream = File.Open(FilePath, FileMode.Open, FileAccess.Read)
         Dim ExtentionStr As String
-        ExtentionStr = Path.GetExtension(FilePath)
-        ' Only a fully lowercase or fully uppercase .xls extension gets the binary reader; every
-        ' other extension, including mixed case such as .Xls, is opened as Open XML.
+        ExtentionStr = Path.GetExtension(FilePath).ToLower
+        ' Only a .xls extension, in any case, gets the binary reader; every other extension is
+        ' opened as Open XML.
         If ExtentionStr = ".xls" Or ExtentionStr = ".XLS" Then
             excelReader = Excel.ExcelReaderFactory.CreateBinaryReader(StreamObj)
         Else
@@ -147,8 +147,8 @@ Public Class Gdline
         For columncount = 0 To result.Tables(0).Columns.Count - 1
             For rowcount = 0 To result.Tables(0).Rows.Count - 1
 
-                ' French decimal commas apply only when the extension is exactly .xlsx in
-                ' lowercase; .xls and .XLSX files keep their periods.
+                ' French decimal commas apply only when the extension is .xlsx, in any case; .xls
+                ' files keep their periods.
                 If (language = "Français" And ExtentionStr = ".xlsx") Then
 
                     If (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START") Then
@@ -254,7 +254,7 @@ Public Class Gdline
     ''' </summary>
     Public Function GetGlCSVFile() As DataTable
         Dim ExtentionStr As String
-        ExtentionStr = Path.GetExtension(glfilename)
+        ExtentionStr = Path.GetExtension(glfilename).ToLower
         Dim datatable As New DataTable
 
         '**************Creating table with headers****************
@@ -302,8 +302,7 @@ Public Class Gdline
         For columncount = 0 To csvData.Columns.Count - 1
             For rowcount = 0 To csvData.Rows.Count - 1
 
-                ' French decimal commas apply only to an extension that is exactly .csv in
-                ' lowercase.
+                ' French decimal commas apply only to a .csv extension, in any case.
                 If (language = "Français" And ExtentionStr = ".csv") Then
 
                     If (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START") Then

@@ -169,13 +169,13 @@ Public Class InputProcess
 #Region "Copy CVS file to datatable"
     ''' <summary>
     ''' Builds a typed copy of csvData. "Date" becomes a DateTime column and every other column a
-    ''' String column. Columns are matched to csvData by position, because only the copied headers
-    ''' in dt2 are renamed.
+    ''' String column. Columns are matched to csvData by position.
     ''' </summary>
     Function GetCSVFile() As DataTable
         Dim dt, dt2 As New DataTable
         inputdat = Nothing
         inputdat = New DataTable
+        fileerr = ""
 
         Try
 
@@ -184,9 +184,10 @@ Public Class InputProcess
                 dt2.Columns.Add()
                 dt2.Columns(i).ColumnName = csvData.Columns(i).ColumnName
             Next
-            ' Renaming happens on dt2, so the Date and Station tests below see the normalised
-            ' names while csvData keeps its own headers.
+            ' Renaming happens on dt2 and on csvData, so the Date and Station tests below and
+            ' the empty-row check see the normalised names.
             CheckStationDateDTCSV(dt2)
+            CheckStationDateDTCSV(csvData)
             ' Rows are removed from csvData before dt is sized from its row count, so dt never
             ' gets blank rows for them.
             CheckEmptyRowsDT(csvData)
@@ -251,8 +252,6 @@ Public Class InputProcess
                     End If
                 Next
             Next
-            ' fileerr is not cleared in this class, so after one failed load every later load in
-            ' this instance skips the sort.
             If fileerr = "" Then
                 dt.DefaultView.Sort = "Station ASC, Date ASC"
             End If
@@ -284,6 +283,7 @@ Public Class InputProcess
         Dim dt, dt2 As New DataTable
         inputdat = Nothing
         inputdat = New DataTable
+        fileerr = ""
         Try
 
             For i As Integer = 0 To dsExcel.Tables(selectedsheetcount).Columns.Count - 1
@@ -291,9 +291,9 @@ Public Class InputProcess
                 dt2.Columns(i).ColumnName = dsExcel.Tables(selectedsheetcount).Columns(i).ColumnName
             Next
             CheckStationDateDT(dt2)
-            ' CheckEmptyRows only cleans Tables(0), so for any other selected sheet the empty rows
-            ' are kept.
-            CheckEmptyRows(dsExcel)
+            ' The selected sheet gets the normalised names too, so its empty rows can be removed.
+            CheckStationDateDT(dsExcel.Tables(selectedsheetcount))
+            CheckEmptyRowsDT(dsExcel.Tables(selectedsheetcount))
             'ADD columns from excel file
             Dim dc As DataColumn
             For j As Integer = 0 To dt2.Columns.Count - 1
@@ -381,10 +381,10 @@ Public Class InputProcess
         Dim sheetnamecount As Integer = 0
         Dim stream As FileStream
         Dim extype As String
-        extype = System.IO.Path.GetExtension(filename)
+        extype = System.IO.Path.GetExtension(filename).ToLower
         stream = File.Open(filename, FileMode.Open, FileAccess.Read)
-        ' Only ".xls" in all lower or all upper case uses the binary reader; every other extension
-        ' is read as Open XML.
+        ' Only ".xls", in any case, uses the binary reader; every other extension is read as Open
+        ' XML.
         If extype = ".xls" Or extype = ".XLS" Then
             excelReader = ExcelReaderFactory.CreateBinaryReader(stream)
         Else
@@ -416,12 +416,11 @@ Public Class InputProcess
             dt.Columns.Add()
             dt.Columns(j).ColumnName = dsExcel.Tables(0).Columns(j).ColumnName
         Next
-        CheckStationDateDT(dt)
+        CheckStationDate(dsExcel)
         CheckEmptyRows(dsExcel)
         For m As Integer = 0 To dsExcel.Tables(0).Columns.Count - 1
             For n As Integer = 0 To dsExcel.Tables(0).Rows.Count - 1
-                ' The extension test is exact, so ".XLSX" does not get the comma swap. The test
-                ' covers only the first sheet.
+                ' The swap covers only the first sheet.
                 If language = "Français" And extype = ".xlsx" Then
                     If dsExcel.Tables(0).Rows(n).Item(m) IsNot DBNull.Value Then
                         If dsExcel.Tables(0).Rows(n).Item(m).ToString() <> "" Then

@@ -420,26 +420,26 @@ Public Class ParMatch
         Dim result As DataSet
         Dim pmtab As DataTable
         Dim filename As String
-        fstream = File.Open(pmfilename, IO.FileMode.Open, IO.FileAccess.Read)
-        filename = IO.Path.GetExtension(pmfilename)
-
-        ' Only ".xls" and ".XLS" select the binary reader; any other extension, including ".Xls",
-        ' is read as Open XML.
-        If filename = ".xls" Or filename = ".XLS" Then
-            excelReader = ExcelReaderFactory.CreateBinaryReader(fstream)
-        Else
-            excelReader = ExcelReaderFactory.CreateOpenXmlReader(fstream)
-        End If
-
-        ' The sheet's first row becomes the column names, so a sheet with one header row and one
-        ' data row yields Rows.Count = 1.
-        excelReader.IsFirstRowAsColumnNames = True
-
-        result = excelReader.AsDataSet()
-        excelReader.Close()
-        ' Only the first worksheet is used.
-        pmtab = result.Tables(0)
         Try
+            fstream = File.Open(pmfilename, IO.FileMode.Open, IO.FileAccess.Read)
+            filename = IO.Path.GetExtension(pmfilename).ToLower
+
+            ' Only ".xls", in any case, selects the binary reader; any other extension is read as
+            ' Open XML.
+            If filename = ".xls" Or filename = ".XLS" Then
+                excelReader = ExcelReaderFactory.CreateBinaryReader(fstream)
+            Else
+                excelReader = ExcelReaderFactory.CreateOpenXmlReader(fstream)
+            End If
+
+            ' The sheet's first row becomes the column names, so a sheet with one header row and one
+            ' data row yields Rows.Count = 1.
+            excelReader.IsFirstRowAsColumnNames = True
+
+            result = excelReader.AsDataSet()
+            excelReader.Close()
+            ' Only the first worksheet is used.
+            pmtab = result.Tables(0)
 
         Catch ex As Exception
             If language = "Français" Then
@@ -447,6 +447,10 @@ Public Class ParMatch
             Else
                 MsgBox("Parameter Match File Opening Error!!", , "PM File Opening Error")
             End If
+            ' The caller is told that no file was read.
+            Throw
+        Finally
+            If fstream IsNot Nothing Then fstream.Close()
         End Try
 
         ' A one-row sheet is treated as a matching table and merged into matchedDat, so

@@ -19,6 +19,20 @@ Public Class CITests
     End Sub
 
     <Fact>
+    Public Sub ARatioCellLeftUnfilledCountsAsNoTest()
+        Dim t As New DataTable
+        For Each c In {"Station", "X_GL", "X"}
+            t.Columns.Add(c)
+        Next
+        t.Rows.Add("A", "SM 2", "0.0")
+        t.Rows.Add("A", "SM 2", "1")
+        Dim ci As New OBLELIN.CI
+        ci.GetCIResult(t, "Z", "EN")
+        ' 0.0 under the lower limit gets no ratio, as "0" does; 1 fails with ratio 2: one test.
+        Assert.Equal({"A", "100", "100", "50", "13.4"}, ci.CIOutputRow.Rows(0).ItemArray.Take(5).Select(Function(v) v.ToString()).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub ComputesTheIndexAndItsIntervalPerStationInR()
         Using f = WqiTests.Matched()
             f.IndexPeriodOpt.Value = "All Years"

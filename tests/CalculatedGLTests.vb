@@ -93,4 +93,37 @@ Public Class CalculatedGLTests
         Assert.Equal("1", result("Number of Less than Detected"))
         Assert.Equal("3", result("Actual Variables Tested"))
     End Sub
+
+    <Fact>
+    Public Sub SeasonsAcrossTheNewYearAndAmmoniaWithoutTemperatureGetTheirGuidelines()
+        Dim data = Table("Station", "Date", "pH", "temp", "P", "AMMONIA")
+        data.Rows.Add("S", "2015-12-15", "7.0", "", "0.04", "1")
+        data.Rows.Add("S", "2015-02-10", "7.0", "10", "0.06", "1")
+        Dim guidelines = Table(GuidelineColumns)
+        guidelines.Rows.Add("P", "SEASON", "", "0.05", "", "", "2000-11-01", "2000-03-31")
+        guidelines.Rows.Add("AMMONIA", "COMPUTE", "", "0.019", "", "", "", "")
+        Dim output As DataTable = Nothing
+        Using f = NewForm()
+            Run(f, Sub() output = Calculate(data, guidelines).DataOutput)
+        End Using
+        Assert.Empty(Messages)
+        Assert.Equal({"0.05", "0.05"}, output.Rows.Cast(Of DataRow).Select(Function(r) r("P_GL").ToString()).ToArray())
+        ' Without a temperature the fraction falls back to 1.81.
+        Assert.Equal("0.019", output.Rows(0)("AMMONIA_GL").ToString())
+        Assert.Equal("1.81", output.Rows(0)("AMMONIA").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub AMeasuredZeroUnderALowerLimitAddsTheLimitAsItsExcursion()
+        ' B: lower limit 4; C: range 1 - 3. Each fails once with a zero: excursions 4 and 1 in 4 tests.
+        Dim data = Table("Station", "Date", "B", "C")
+        data.Rows.Add("S", "2015-01-01", "0", "2")
+        data.Rows.Add("S", "2015-02-01", "5", "0")
+        Dim guidelines = Table(GuidelineColumns)
+        guidelines.Rows.Add("B", "<", "4", "", "", "", "", "")
+        guidelines.Rows.Add("C", "<>", "1", "3", "", "", "", "")
+        Dim result = Calculate(data, guidelines).ResultOutput.Rows(0)
+        Assert.Equal("55.6", result("F3"))
+        Assert.Equal(Math.Round(100 - Math.Sqrt(100 ^ 2 + 50 ^ 2 + (1.25 / 0.0225) ^ 2) / 1.732, 1).ToString(), result("CCME WQI"))
+    End Sub
 End Class

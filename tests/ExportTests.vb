@@ -49,6 +49,19 @@ Public Class ExportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CancellingTheSaveDialogSavesNothing()
+        For Each dataFile In {"wq_data.xlsx", "wq_data.csv"}
+            Dim fallback = "WQIResults" & Path.GetExtension(dataFile)
+            System.IO.File.Delete(fallback)
+            Using f = GuidelineTests.Loaded(dataFile, "guidelines.csv")
+                Run(f, Sub() Click(f.ExpExcelbtn), New String() {Nothing})
+                Assert.Empty(Messages)
+                Assert.False(System.IO.File.Exists(fallback), fallback)
+            End Using
+        Next
+    End Sub
+
     Private Shared Function Calculated(data As String) As Form1
         Dim f = GuidelineTests.Loaded(data, "guidelines.csv")
         f.GLselectchk.Checked = True

@@ -100,6 +100,12 @@ Public Class GuidelineTests
             Run(f, Sub() Click(f.loadPMbtn), New String() {Nothing})
             Assert.Equal("Please select an Excel Input File", f.lblPMWarn.Text)
             Assert.True(f.lblPMWarn.Visible)
+            Dim corrupt = ExportTests.TempFile("ParMatch.xlsx")
+            File.WriteAllText(corrupt, "not a workbook")
+            Run(f, Sub() Click(f.loadPMbtn), corrupt)
+            Assert.Equal({"Parameter Match File Opening Error!!"}, Messages)
+            Assert.Equal("Invalid Parameter Matching file", f.lblPMWarn.Text)
+            Assert.True(f.lblPMWarn.Visible)
         End Using
     End Sub
 End Class

@@ -37,6 +37,38 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub HeadersHoldingTheWordStationAreFoundAndBlankRowsDropped()
+        Using f = NewForm()
+            Dim csv = ExportTests.TempFile("data.csv")
+            File.WriteAllLines(csv, {"Station ID,Date,pH", "B,2014-01-01,7", "A,2015-01-01,8", "A,2014-01-01,6"})
+            Run(f, Sub() Click(f.ImportBrowseFilebtn), csv)
+            Assert.Equal({"A 2014-01-01", "A 2015-01-01", "B 2014-01-01"}, Enumerable.Range(0, f.dgData.Rows.Count).Select(Function(i) f.dgData.Rows(i).Cells("Station").Text & " " & CDate(f.dgData.Rows(i).Cells("Date").Value).ToString("yyyy-MM-dd")).ToArray())
+            ' A workbook whose first sheet names its station column "Station ID", and whose second
+            ' sheet has a blank row between its samples.
+            Dim xlsx = ExportTests.TempFile("data.xlsx")
+            Dim book As New NPOI.XSSF.UserModel.XSSFWorkbook()
+            For Each sheet In {({"Station ID,Date,pH", "A,2014-01-01,7"}), ({"Station,Date,pH", "C,2014-01-01,7", "", "C,2015-01-01,8"})}
+                Dim target = book.CreateSheet("S" & book.NumberOfSheets)
+                For r = 0 To sheet.Length - 1
+                    Dim row = target.CreateRow(r)
+                    Dim cells = If(sheet(r) = "", {}, sheet(r).Split(","c))
+                    For c = 0 To cells.Length - 1
+                        row.CreateCell(c).SetCellValue(cells(c))
+                    Next
+                Next
+            Next
+            Using stream As New FileStream(xlsx, FileMode.Create)
+                book.Write(stream)
+            End Using
+            Run(f, Sub() Click(f.ImportBrowseFilebtn), xlsx)
+            Assert.Empty(Messages)
+            Assert.Equal("A", f.dgData.Rows(0).Cells("Station").Text)
+            f.loadTblDrop.SelectedIndex = 1
+            Assert.Equal({"C", "C"}, f.dgData.Rows.Select(Function(r) r.Cells("Station").Text).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileWithoutStationHeaderIsReported()
         Using f = NewForm()
             Load(f, "wq_data_no_station.csv")
