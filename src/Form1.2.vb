@@ -83,7 +83,7 @@ Partial Public Class Form1
                         strExt = Path.GetExtension(inp.fName).ToLower
                         ' Excel extensions, in any case, are read as workbooks; any other
                         ' extension goes to the CSV reader.
-                        If strExt = ".xls" Or strExt = ".xlsx" Or strExt = ".XLS" Or strExt = ".XLSX" Then
+                        If strExt = ".xls" Or strExt = ".xlsx" Then
                             loadTblDrop.DisplayMember = "TABLE_NAME"
                             loadTblDrop.DataSource = inp.GetSheetName()
                             importdataloadlbl.Visible = True
@@ -300,7 +300,7 @@ Partial Public Class Form1
 
             Dim glfile As New DataTable
             ' The Excel guideline file is read twice, once for the grid and once into glfile.
-            If strExt = ".xls" Or strExt = ".XLS" Or strExt = ".xlsx" Or strExt = ".XLSX" Then
+            If strExt = ".xls" Or strExt = ".xlsx" Then
                 Me.dgGL.DataSource = gl.GetGlExcelFile()
                 dgGL.DataBind()
                 glfile = gl.GetGlExcelFile()

@@ -108,8 +108,8 @@ Partial Public Class Form1
       ExtFile = System.IO.Path.GetExtension(inp.fName).ToLower
 
       ' The input file's extension, in any case, picks the output layout.
-      If ExtFile = ".xls" Or ExtFile = ".XLS" Or ExtFile = ".xlsx" Or ExtFile = ".XLSX" Then
-        If ExtFile = ".xlsx" Or ExtFile = ".XLSX" Then
+      If ExtFile = ".xls" Or ExtFile = ".xlsx" Then
+        If ExtFile = ".xlsx" Then
           ' Only .xlsx switches to the Excel 2007 format. For .xls the workbook keeps its default
           ' format.
           Xlworkbook.SetCurrentFormat(WorkbookFormat.Excel2007)
@@ -175,7 +175,7 @@ Partial Public Class Form1
           Dim SavePath As String = FindSavePath(FileName)
           If SavePath <> "" Then Xlworkbook.Save(SavePath)
         End If
-      ElseIf ExtFile = ".csv" Or ExtFile = ".CSV" Then
+      ElseIf ExtFile = ".csv" Then
         If inp.CheckLanguage = "Français" Then
           Xlworksheet = Xlworkbook.Worksheets.Add("Sortie du compte-rendu")
           Xlworkbook.WindowOptions.SelectedWorksheet = Xlworkbook.Worksheets("Sortie du compte-rendu")

@@ -84,7 +84,7 @@ Public Class Gdline
         ExtentionStr = Path.GetExtension(FilePath).ToLower
         ' Only a .xls extension, in any case, gets the binary reader; every other extension is
         ' opened as Open XML.
-        If ExtentionStr = ".xls" Or ExtentionStr = ".XLS" Then
+        If ExtentionStr = ".xls" Then
             excelReader = Excel.ExcelReaderFactory.CreateBinaryReader(StreamObj)
         Else
             excelReader = Excel.ExcelReaderFactory.CreateOpenXmlReader(StreamObj)

@@ -385,7 +385,7 @@ Public Class InputProcess
         stream = File.Open(filename, FileMode.Open, FileAccess.Read)
         ' Only ".xls", in any case, uses the binary reader; every other extension is read as Open
         ' XML.
-        If extype = ".xls" Or extype = ".XLS" Then
+        If extype = ".xls" Then
             excelReader = ExcelReaderFactory.CreateBinaryReader(stream)
         Else
             excelReader = ExcelReaderFactory.CreateOpenXmlReader(stream)
@@ -411,11 +411,6 @@ Public Class InputProcess
         End Try
 
 
-        Dim dt As New DataTable
-        For j As Integer = 0 To dsExcel.Tables(0).Columns.Count - 1
-            dt.Columns.Add()
-            dt.Columns(j).ColumnName = dsExcel.Tables(0).Columns(j).ColumnName
-        Next
         CheckStationDate(dsExcel)
         CheckEmptyRows(dsExcel)
         For m As Integer = 0 To dsExcel.Tables(0).Columns.Count - 1

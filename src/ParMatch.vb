@@ -426,7 +426,7 @@ Public Class ParMatch
 
             ' Only ".xls", in any case, selects the binary reader; any other extension is read as
             ' Open XML.
-            If filename = ".xls" Or filename = ".XLS" Then
+            If filename = ".xls" Then
                 excelReader = ExcelReaderFactory.CreateBinaryReader(fstream)
             Else
                 excelReader = ExcelReaderFactory.CreateOpenXmlReader(fstream)

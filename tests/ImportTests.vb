@@ -41,8 +41,7 @@ Public Class ImportTests
         Using f = NewForm()
             Dim csv = ExportTests.TempFile("data.csv")
             File.WriteAllLines(csv, {"Station ID,Date,pH", "B,2014-01-01,7", "A,2015-01-01,8", "A,2014-01-01,6"})
-            Run(f, Sub() Click(f.ImportBrowseFilebtn), csv)
-            Assert.Equal({"A 2014-01-01", "A 2015-01-01", "B 2014-01-01"}, Enumerable.Range(0, f.dgData.Rows.Count).Select(Function(i) f.dgData.Rows(i).Cells("Station").Text & " " & CDate(f.dgData.Rows(i).Cells("Date").Value).ToString("yyyy-MM-dd")).ToArray())
+            Assert.Equal({"A 2014-01-01", "A 2015-01-01", "B 2014-01-01"}, Load(f, csv))
             ' A workbook whose first sheet names its station column "Station ID", and whose second
             ' sheet has a blank row between its samples.
             Dim xlsx = ExportTests.TempFile("data.xlsx")
@@ -60,9 +59,8 @@ Public Class ImportTests
             Using stream As New FileStream(xlsx, FileMode.Create)
                 book.Write(stream)
             End Using
-            Run(f, Sub() Click(f.ImportBrowseFilebtn), xlsx)
+            Assert.Equal({"A 2014-01-01"}, Load(f, xlsx))
             Assert.Empty(Messages)
-            Assert.Equal("A", f.dgData.Rows(0).Cells("Station").Text)
             f.loadTblDrop.SelectedIndex = 1
             Assert.Equal({"C", "C"}, f.dgData.Rows.Select(Function(r) r.Cells("Station").Text).ToArray())
         End Using
