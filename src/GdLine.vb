@@ -1,5 +1,5 @@
 Imports OBLELIN.CalculateIndex
-Imports Infragistics3.Documents.Excel
+Imports Infragistics.Documents.Excel
 Imports System.IO
 Imports Excel
 Imports System.Data
