@@ -384,7 +384,7 @@ Public Class CI
 
                 If copytable.Rows(ic)(jc).ToString.Substring(0, 1).ToLower() = "l" Or copytable.Rows(ic)(jc).ToString.Substring(0, 1).ToLower() = "<" Then ' test for limit detection cases
                     If ltdet = "Z" Then
-                        copytable.Rows(ic)(jc) = CType(0, String)                               '' set to zero 
+                        copytable.Rows(ic)(jc) = "0" '' set to zero
                     ElseIf ltdet = "DL" Then
                         copytable.Rows(ic)(jc) = indatstr.Rows(ic)(jc).ToString.Substring(1, indatstr.Rows(ic)(jc).ToString.Length - 1) '' set to detection limit
                     ElseIf ltdet = "HDL" Then
@@ -486,7 +486,7 @@ Public Class CI
                     For jc As Integer = 0 To inputtbl.Columns.Count - 1
 
 
-                        If inputtbl.Columns(jc).ColumnName.ToString().ToLower = "station" Then
+                        If inputtbl.Columns(jc).ColumnName.ToLower = "station" Then
                             stinc = inputtbl.Rows(ic)("Station")
                             unqstn.Add(stinc)
                             Exit For

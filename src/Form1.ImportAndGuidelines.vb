@@ -107,8 +107,8 @@ Partial Public Class Form1
                             oFH = New clsFileHandler(importfnametxt.Text)
                             oFH.Delimiter = ","
                             ' Row 0 holds the headers and data starts at row 1.
-                            oFH.DataRow1 = Convert.ToInt32(1)
-                            oFH.HeaderRow = Convert.ToInt32(0)
+                            oFH.DataRow1 = 1
+                            oFH.HeaderRow = 0
                             ' CSVtoTable must be assigned before GetCSVFile reads it.
                             inp.CSVtoTable = oFH.CSVToTable
 
@@ -194,13 +194,13 @@ Partial Public Class Form1
         Dim ermsg As String
         If inp.dMiss <> "" Then
             Me.lblinpErr.ForeColor = Color.OrangeRed
-            lblinpErr.Font = New Font("Arial", CSng(8), FontStyle.Bold)
+            lblinpErr.Font = New Font("Arial", 8, FontStyle.Bold)
             ermsg = inp.dMiss
             lblinpErr.Text = ermsg
             lblinpErr.Visible = True
             MessageBox.Show(ermsg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
-            lblinpErr.Font = New Font("Arial", CSng(8), FontStyle.Regular)
+            lblinpErr.Font = New Font("Arial", 8, FontStyle.Regular)
             ermsg = ""
             lblinpErr.Text = ""
             lblinpErr.Visible = False
@@ -307,8 +307,8 @@ Partial Public Class Form1
             Else
                 oFH = New clsFileHandler(glnametxt.Text)
                 oFH.Delimiter = ","
-                oFH.DataRow1 = Convert.ToInt32(1)
-                oFH.HeaderRow = Convert.ToInt32(0)
+                oFH.DataRow1 = 1
+                oFH.HeaderRow = 0
                 gl.CSVtoTable = oFH.CSVToTable
 
                 Me.dgGL.DataSource = gl.GetGlCSVFile()
@@ -390,7 +390,7 @@ Partial Public Class Form1
         ' entries in any case from the file are stored in one form.
         EIcol.ValueList = calGL.Vlist()
         For i As Integer = 0 To dgGL.Rows.Count - 1
-            Me.dgGL.Rows(i).Cells("EXCEED_IF").Value = Me.dgGL.Rows(i).Cells("EXCEED_IF").Text.ToString.ToUpper
+            Me.dgGL.Rows(i).Cells("EXCEED_IF").Value = Me.dgGL.Rows(i).Cells("EXCEED_IF").Text.ToUpper
         Next
     End Sub
 End Class

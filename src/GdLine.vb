@@ -151,7 +151,7 @@ Public Class Gdline
                 ' files keep their periods.
                 If (language = "Français" And ExtentionStr = ".xlsx") Then
 
-                    If (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START") Then
+                    If (datatable.Columns(columncount).ColumnName = "SEASON_START") Then
                         ' Null and empty cells are skipped and remain DBNull in the result.
                         If (result.Tables(0).Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             ' Non-Double values are stored as they are and must be convertible to
@@ -169,7 +169,7 @@ Public Class Gdline
                             End If
                         End If
 
-                    ElseIf (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_FINISH") Then
+                    ElseIf (datatable.Columns(columncount).ColumnName = "SEASON_FINISH") Then
                         If (result.Tables(0).Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (result.Tables(0).Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_FINISH is of type double value, if so, convert to datetime
@@ -194,7 +194,7 @@ Public Class Gdline
                     End If
                 Else
                     'Parameter value will have . decimal
-                    If datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START" Then
+                    If datatable.Columns(columncount).ColumnName = "SEASON_START" Then
                         ' Season dates convert the same way in both language branches; language
                         ' only changes the other columns.
                         If (result.Tables(0).Rows(rowcount)(columncount) IsNot DBNull.Value) Then
@@ -207,7 +207,7 @@ Public Class Gdline
                                 End If
                             End If
                         End If
-                    ElseIf datatable.Columns(columncount).ColumnName.ToString() = "SEASON_FINISH" Then
+                    ElseIf datatable.Columns(columncount).ColumnName = "SEASON_FINISH" Then
                         If (result.Tables(0).Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (result.Tables(0).Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_FINISH is of type double value, if so, convert to datetime
@@ -305,7 +305,7 @@ Public Class Gdline
                 ' French decimal commas apply only to a .csv extension, in any case.
                 If (language = "Français" And ExtentionStr = ".csv") Then
 
-                    If (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START") Then
+                    If (datatable.Columns(columncount).ColumnName = "SEASON_START") Then
                         If (csvData.Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (csvData.Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_START is of type double value, if so, convert to datetime
@@ -319,7 +319,7 @@ Public Class Gdline
 
                             End If
                         End If
-                    ElseIf (datatable.Columns(columncount).ColumnName.ToString() = "SEASON_FINISH") Then
+                    ElseIf (datatable.Columns(columncount).ColumnName = "SEASON_FINISH") Then
                         If (csvData.Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (csvData.Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_FINISH is of type double value, if so, convert to datetime
@@ -339,7 +339,7 @@ Public Class Gdline
                     End If
                 Else
                     'Parameter value will have . decimal
-                    If datatable.Columns(columncount).ColumnName.ToString() = "SEASON_START" Then
+                    If datatable.Columns(columncount).ColumnName = "SEASON_START" Then
                         If (csvData.Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (csvData.Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_START is of type double value, if so, convert to datetime
@@ -350,7 +350,7 @@ Public Class Gdline
                                 End If
                             End If
                         End If
-                    ElseIf datatable.Columns(columncount).ColumnName.ToString() = "SEASON_FINISH" Then
+                    ElseIf datatable.Columns(columncount).ColumnName = "SEASON_FINISH" Then
                         If (csvData.Rows(rowcount)(columncount) IsNot DBNull.Value) Then
                             If (csvData.Rows(rowcount)(columncount).ToString() <> "") Then
                                 'Check if the SEASON_FINISH is of type double value, if so, convert to datetime

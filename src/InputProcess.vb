@@ -232,7 +232,7 @@ Public Class InputProcess
             Next
             For m As Integer = 0 To dt.Columns.Count - 1
                 For n As Integer = 0 To dt.Rows.Count - 1
-                    If dt.Columns(m).ColumnName.ToString.ToLower = "date" Then
+                    If dt.Columns(m).ColumnName.ToLower = "date" Then
                         ' A numeric date is an OLE Automation serial number. For example, 2.0
                         ' becomes 1 January 1900.
                         If csvData.Rows(n).Item(m).GetType().ToString() = "System.Double" Then
@@ -338,7 +338,7 @@ Public Class InputProcess
             For m As Integer = 0 To dt.Columns.Count - 1
                 For n As Integer = 0 To dt.Rows.Count - 1
 
-                    If dt.Columns(m).ColumnName.ToString.ToLower = "date" Then
+                    If dt.Columns(m).ColumnName.ToLower = "date" Then
                         ' As in the CSV path, a Double cell is taken as an Excel serial date.
                         If dsExcel.Tables(selectedsheetcount).Rows(n).Item(m).GetType().ToString() = "System.Double" Then
                             dt.Rows(n).Item("Date") = DateTime.FromOADate(dsExcel.Tables(selectedsheetcount).Rows(n).Item(m))
@@ -830,7 +830,7 @@ Public Class InputProcess
             For i As Integer = 0 To inputdat.Rows.Count - 1
                 If Not inputdat Is DBNull.Value Then
                     For j As Integer = 0 To inputdat.Columns.Count - 1
-                        If inputdat.Columns(j).ColumnName.ToString.ToLower = "station" Then
+                        If inputdat.Columns(j).ColumnName.ToLower = "station" Then
                             stationName = inputdat.Rows(i).Item("Station")
                             uniqueStation.Add(stationName)
                             Exit For

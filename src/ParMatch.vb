@@ -122,7 +122,7 @@ Public Class ParMatch
             End Try
         Next
 
-        pmval.DisplayStyle = CType(3, Infragistics.Win.ValueListDisplayStyle)
+        pmval.DisplayStyle = Infragistics.Win.ValueListDisplayStyle.DisplayTextAndPicture
         pmval.SortStyle = Infragistics.Win.ValueListSortStyle.Ascending
 
         Return pmval
@@ -135,7 +135,7 @@ Public Class ParMatch
                 Try
                     ' If matchedDat has no rows, every comparison throws and is swallowed, so the
                     ' result is True.
-                    If inpdat.Columns(i).ColumnName.ToString.ToLower = matchedDat.Rows(0)(j).ToString.ToLower Then
+                    If inpdat.Columns(i).ColumnName.ToLower = matchedDat.Rows(0)(j).ToString.ToLower Then
                         duplicatePar = matchedDat.Rows(0)(j)
                         Return False
                     End If
@@ -212,7 +212,7 @@ Public Class ParMatch
         End If
 
         For i = 0 To inpdat.Columns.Count - 1
-            inpPar = inpdat.Columns(i).ColumnName.ToString().ToLower
+            inpPar = inpdat.Columns(i).ColumnName.ToLower
 
             ' Status is written by position i, so this table's columns must keep inpdat's order.
             ' That is why the header column is inserted at ordinal 0 only after this loop.
@@ -286,7 +286,7 @@ Public Class ParMatch
                     allowed = False
 
                 Else
-                    If inpPar.ToString.ToLower = "station" Or inpPar.ToString.ToLower = "date" Then
+                    If inpPar = "station" Or inpPar = "date" Then
                         allowed = False
 
                     End If
@@ -352,7 +352,7 @@ Public Class ParMatch
         For i = 0 To dt.Columns.Count - 1
 
 
-            inpdataPar = dt.Columns(i).ColumnName.ToString
+            inpdataPar = dt.Columns(i).ColumnName
             matchDataPar = dt.Rows(0)(i).ToString.ToLower
             For j = 0 To curpar.Rows.Count - 1
                 Dim val2 As String = curpar.Rows(j)("PARAMETER_ID").ToString.ToLower
