@@ -113,12 +113,10 @@ Partial Public Class Form1
             Dim dt As New DataTable
             dt.Rows.Add()
             Dim y As Integer
-            Dim YY0 As Integer
             For y = 0 To (dgPM.Rows.Band.Columns.Count - 1)
                 dt.Columns.Add()
-                dt.Columns(YY0).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(y).Header.Caption
-                dt.Rows(0).Item(YY0) = Me.dgPM.Rows(0).Cells(y).Text
-                YY0 += 1
+                dt.Columns(y).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(y).Header.Caption
+                dt.Rows(0).Item(y) = Me.dgPM.Rows(0).Cells(y).Text
             Next
             pm.MatchedData = dt.Copy
             dt.Dispose()
@@ -174,7 +172,7 @@ Partial Public Class Form1
             If pmloadtxt.Text <> "" Then
                 Dim matchnum As Integer = pm.GetPMExcelFile().Rows.Count
                 ' A matching file is accepted only when it yields exactly one row.
-                If matchnum.ToString <> "1" Then
+                If matchnum <> 1 Then
                     If inp.CheckLanguage = "Français" Then
                         lblPMWarn.Text = "Fichier invalide d'appariement de paramètres"
                     Else : lblPMWarn.Text = "Invalid Parameter Matching file"
@@ -188,13 +186,11 @@ Partial Public Class Form1
                     dgPM.DataBind()
 
                     dt.Rows.Add()
-                    Dim y0 As Integer
-                    Dim YY0 As Integer
-                    For y0 = 0 To (dgPM.Rows.Band.Columns.Count - 1)
+                    Dim y As Integer
+                    For y = 0 To (dgPM.Rows.Band.Columns.Count - 1)
                         dt.Columns.Add()
-                        dt.Columns(YY0).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(y0).Header.Caption
-                        dt.Rows(0).Item(YY0) = Me.dgPM.Rows(0).Cells(y0).Text
-                        YY0 += 1
+                        dt.Columns(y).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(y).Header.Caption
+                        dt.Rows(0).Item(y) = Me.dgPM.Rows(0).Cells(y).Text
                     Next
                     pm.MatchedData = dt.Copy
                     dt.Dispose()
@@ -328,19 +324,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ParamMatchOp()
-        Dim x6 As Integer = 0
+        Dim matchedCol As Integer = 0
         Dim dt As New DataTable("PMTable")
         dt.Rows.Add()
-        Dim i5 As Integer
+        Dim gridCol As Integer
         Dim duplicatepar As String
         ' Column 0 is included too when its text is not "Not Matched".
-        For i5 = 0 To (dgPM.Rows.Band.Columns.Count - 1)
-            If dgPM.Rows(0).Cells(i5).Text <> "Not Matched" Then
+        For gridCol = 0 To (dgPM.Rows.Band.Columns.Count - 1)
+            If dgPM.Rows(0).Cells(gridCol).Text <> "Not Matched" Then
 
                 dt.Columns.Add()
-                dt.Columns(x6).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(i5).Header.Caption
-                dt.Rows(0).Item(x6) = Me.dgPM.Rows(0).Cells(i5).Text
-                x6 += 1
+                dt.Columns(matchedCol).ColumnName = Me.dgPM.DisplayLayout.Bands(0).Columns(gridCol).Header.Caption
+                dt.Rows(0).Item(matchedCol) = Me.dgPM.Rows(0).Cells(gridCol).Text
+                matchedCol += 1
             End If
         Next
 
