@@ -259,7 +259,6 @@ Public Class CalculatedGL
 
         dtlogic = Nothing
         dtlogic = New DataTable
-        Dim orgCI As System.Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
         Dim intCols, intRows As Integer
         For intCols = 0 To inpdat.Columns.Count - 1

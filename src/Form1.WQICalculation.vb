@@ -14,10 +14,6 @@ Imports System.Drawing.Printing 'Printing stuff here
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Initial variables declaration"
-    '****************************************
-#End Region
-
 #Region "Cells Color Changes"
     Private Sub ChangeGridColor()
         Dim dtPassFailDetail As New DataTable
@@ -190,7 +186,7 @@ Partial Public Class Form1
                     ' Doubling single quotes keeps a name like O'Neil valid inside the RowFilter
                     ' literal, while calGL.StationName later gets the name as it is.
                     ' Year is compared as text, so season must equal the Year value exactly.
-                    dtCopyIn.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year = '" & season & "'"
+                    dtCopyIn.DefaultView.RowFilter = "Station = '" & sStationName.Replace("'", "''") & "' AND Year = '" & season & "'"
                     dtIn = dtCopyIn.DefaultView.ToTable
 
                     ' Copy gives calGL its own rows, separate from the filtered table.
@@ -252,7 +248,7 @@ Partial Public Class Form1
                         ' '2005' through '2007', both ends included. These are text comparisons,
                         ' which order correctly only for four-digit years. A season shorter than
                         ' nine characters makes Substring throw.
-                        dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
+                        dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
                         dtData = dtIn_gl.DefaultView.ToTable
 
                         calGL.Indata = dtData.Copy
@@ -308,7 +304,7 @@ Partial Public Class Form1
 
                             ' All Years uses the same range parsing, so the dropdown text must
                             ' also be a nine-character year span here.
-                            dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
+                            dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.Replace("'", "''") & "' AND Year >= '" & season.Substring(0, 4) & "' AND Year <= '" & season.Substring(5, 4) & "'"
                             dtData = dtIn_gl.DefaultView.ToTable
                             calGL.Indata = dtData.Copy
                             calGL.CopyInputData()
@@ -361,7 +357,7 @@ Partial Public Class Form1
                 'prevent station name include special char....like'.
 
                 ' Both date bounds are inclusive.
-                dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.ToString.Replace("'", "''") & "' AND Date >= '" & inp.StartDate.ToString & "' AND Date <= '" & inp.EndDate.ToString & "'"
+                dtIn_gl.DefaultView.RowFilter = "Station = '" & sStationName.Replace("'", "''") & "' AND Date >= '" & inp.StartDate.ToString & "' AND Date <= '" & inp.EndDate.ToString & "'"
 
                 dtData = dtIn_gl.DefaultView.ToTable
 

@@ -63,10 +63,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    'Menus
-
-    'File Diag Boxes and Excel Export
-
     Friend WithEvents importlnklbl As System.Windows.Forms.LinkLabel
     Friend WithEvents importlbl1 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents titlelbl As Infragistics.Win.Misc.UltraLabel
